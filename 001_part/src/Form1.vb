@@ -124,9 +124,9 @@ Public Class Form1
         End If
 
         If Not TempStr.Length = 0 Then
-            ' Line feeds are dropped and lines are split on carriage returns. "A\r\nB\r\n" becomes
+            ' Carriage returns are dropped and lines are split on line feeds. "A\r\nB\r\n" becomes
             ' "A", "B" and a trailing empty item when the output ends with a line break.
-            PrinterList.Items.AddRange(TempStr.Replace(ControlChars.Lf, "").Split(ControlChars.Cr))
+            PrinterList.Items.AddRange(TempStr.Replace(ControlChars.Cr, "").Split(ControlChars.Lf))
             PrinterList.SelectedIndex = 0
         End If
 
@@ -177,7 +177,7 @@ Public Class Form1
         Button2.Show()
 
         If Not TempStr.Length = 0 Then
-            FormList.Items.AddRange(TempStr.Replace(ControlChars.Lf, "").Split(ControlChars.Cr))
+            FormList.Items.AddRange(TempStr.Replace(ControlChars.Cr, "").Split(ControlChars.Lf))
             FormList.SelectedIndex = 0
         End If
 
@@ -201,7 +201,7 @@ Public Class Form1
         Button2.Hide()
 
         If Not TempStr.Length = 0 Then
-            FormList.Items.AddRange(TempStr.Replace(ControlChars.Lf, "").Split(ControlChars.Cr))
+            FormList.Items.AddRange(TempStr.Replace(ControlChars.Cr, "").Split(ControlChars.Lf))
             FormList.SelectedIndex = 0
         End If
 

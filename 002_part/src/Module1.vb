@@ -253,7 +253,11 @@ Module Module1
         Else
             PS = New System.Drawing.Printing.PrinterSettings
 
-            PS.PrinterName = CommandLine(1)
+            ' Mono throws here for a name that is not installed, after taking it; IsValid then refuses it.
+            Try
+                PS.PrinterName = CommandLine(1)
+            Catch ex As Exception
+            End Try
             ' Only a name that Windows recognises as an installed printer is saved.
             If PS.IsValid = False Then
                 FormStatusVal = -10

@@ -475,7 +475,7 @@ Public Class PrintProcForm
         Width = (FormSize.Width - 26) * 1000 / 254
         Height = (FormSize.Height - 2) * 1000 / 254
         For I = 0 To PaperData.GetUpperBound(0)
-            If PaperData(I).Width >= FormSize.Width Then     'Widthが伝票サイズを超えるものが対象
+            If PaperData(I).Width >= Width Then     'Widthが伝票サイズを超えるものが対象
                 ' Only exact paper heights match here, and for each height the last qualifying
                 ' paper wins.
                 Select Case PaperData(I).Height
