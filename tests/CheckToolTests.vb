@@ -2,7 +2,13 @@ Imports System.Text
 
 ' The check tool (Form1) beside DeliverySlip.exe: each button runs one command and reports its exit.
 Public Class CheckToolTests
+    Implements IDisposable
+
     Public Sub New()
+        CloseAll()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
         CloseAll()
     End Sub
 

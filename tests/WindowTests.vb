@@ -1,6 +1,12 @@
 ' The windows of DeliverySlip.exe, driven through their own buttons.
 Public Class WindowTests
+    Implements IDisposable
+
     Public Sub New()
+        CloseAll()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
         CloseAll()
     End Sub
 
