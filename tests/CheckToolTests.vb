@@ -2,15 +2,7 @@ Imports System.Text
 
 ' The check tool (Form1) beside DeliverySlip.exe: each button runs one command and reports its exit.
 Public Class CheckToolTests
-    Implements IDisposable
-
-    Public Sub New()
-        CloseAll()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        CloseAll()
-    End Sub
+    Inherits ScreenTest
 
     Private Shared Function Tool(dir As String) As Win
         Launch(dir, "DeliverySlipCheck.exe")

@@ -213,3 +213,16 @@ Public Module Harness
         Thread.Sleep(500)
     End Sub
 End Module
+
+' A test on the screen: starts and ends with no program of the project left running on it.
+Public MustInherit Class ScreenTest
+    Implements IDisposable
+
+    Public Sub New()
+        CloseAll()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CloseAll()
+    End Sub
+End Class

@@ -1,14 +1,6 @@
 ' The windows of DeliverySlip.exe, driven through their own buttons.
 Public Class WindowTests
-    Implements IDisposable
-
-    Public Sub New()
-        CloseAll()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        CloseAll()
-    End Sub
+    Inherits ScreenTest
 
     <Fact>
     Public Sub TheControlPanelOpensWithoutArgumentsAndItsCloseEndsWithZero()
