@@ -32,6 +32,14 @@ Public Class CommandTests
     End Sub
 
     <Fact>
+    Public Sub ReportsIntoAFolderThatDoesNotExistGiveAWriteFailure()
+        Dim dir = FreshCopy()
+        Dim missing = Path.Combine(dir, "no-such-folder", "list.txt")
+        Assert.Equal(-6, Run(dir, "prnrep", missing))
+        Assert.Equal(-6, Run(dir, "formrep", missing))
+    End Sub
+
+    <Fact>
     Public Sub LayoutCommandsRefuseAMissingLayoutFileOrFont()
         Dim dir = FreshCopy()
         Dim layouts = Path.Combine(dir, "Prnform.dat")

@@ -10,7 +10,7 @@ Public Module Harness
     Public ReadOnly TestDir As String = AppDomain.CurrentDomain.BaseDirectory
     Public ReadOnly BinDir As String = Path.GetFullPath(Path.Combine(TestDir, "..", "..", "bin"))
     Public ReadOnly TestLayouts As String = Path.Combine(TestDir, "Prnform.dat")
-    Private ReadOnly PdfDir As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
+    Public ReadOnly PdfDir As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
 
     Public Function FreshCopy(Optional layoutFile As String = Nothing) As String
         Dim dir = Path.Combine(Path.GetTempPath(), "ds-" & Guid.NewGuid().ToString("N"))

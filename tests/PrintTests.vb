@@ -1,4 +1,5 @@
 Imports System.Text
+Imports System.Threading
 
 ' Unattended printing (print FILE|clip) onto the stand-in slip printer, read back from its PDFs.
 Public Class PrintTests
@@ -83,6 +84,21 @@ Public Class PrintTests
         Next
         Assert.Equal(-5, Run(dir, "print", data, "C=X"))
         Assert.Equal(-7, Run(dir, "print", Path.Combine(dir, "none.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub ADefaultPrinterThatIsGoneIsRefusedAndNothingPrinted()
+        Dim dir = FreshCopy()
+        Tool("lpadmin", "-p GoneSlip -E -v cups-pdf:/ -P """ & Path.Combine(BinDir, "..", "stubs", "slip-printer.ppd") & """")
+        Try
+            Assert.Equal(0, Run(dir, "prnsel", "GoneSlip"))
+        Finally
+            Tool("lpadmin", "-x GoneSlip")
+        End Try
+        Assert.Equal(-10, Print(dir, Rec("R1")))
+        Thread.Sleep(2000)
+        Assert.Empty(Directory.GetFiles(PdfDir))
+        Assert.Equal("", Tool("lpstat", "-o").Trim())
     End Sub
 
     <Fact>

@@ -322,13 +322,13 @@ Module Module1
         Else
             ' The target file is overwritten, not appended to, and is written in the system ANSI
             ' code page.
-            PrintStream = New StreamWriter(CommandLine(1), False, Encoding.Default)
             Try
+                PrintStream = New StreamWriter(CommandLine(1), False, Encoding.Default)
                 PrintStream.Write(TmpMM)
             Catch ex As Exception
                 FormStatusVal = -6
             End Try
-            PrintStream.Close()
+            If PrintStream IsNot Nothing Then PrintStream.Close()
         End If
     End Sub
 
@@ -349,13 +349,13 @@ Module Module1
         If CommandLine.Length = 1 OrElse CommandLine(1).ToLower() = "clip" Then
             Clipboard.SetDataObject(TmpMM, True)
         Else
-            PrintStream = New StreamWriter(CommandLine(1), False, Encoding.Default)
             Try
+                PrintStream = New StreamWriter(CommandLine(1), False, Encoding.Default)
                 PrintStream.Write(TmpMM)
             Catch ex As Exception
                 FormStatusVal = -6
             End Try
-            PrintStream.Close()
+            If PrintStream IsNot Nothing Then PrintStream.Close()
         End If
     End Sub
 

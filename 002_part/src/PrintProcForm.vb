@@ -77,7 +77,11 @@ Public Class PrintProcForm
             '自動印刷処理 ( 周期処理 の場合 )
             MakePrnFormIndex()
             If FormStatusVal = 0 Then
-                PrintDocument1.PrinterSettings.PrinterName = ConfigData.PrinterName         'プリンターの選択
+                ' Mono throws here for a name that is not installed, after taking it; IsValid then refuses it.
+                Try
+                    PrintDocument1.PrinterSettings.PrinterName = ConfigData.PrinterName         'プリンターの選択
+                Catch ex As Exception
+                End Try
                 If PrintDocument1.PrinterSettings.IsValid = False Then
                     FormStatusVal = -10
                 Else
@@ -135,7 +139,10 @@ Public Class PrintProcForm
 
     Private Sub PrintCommand_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintCommand.Click
         FormStatusVal = 0
-        PrintDocument1.PrinterSettings.PrinterName = PrinterSelect.SelectedItem      'プリンターの選択
+        Try
+            PrintDocument1.PrinterSettings.PrinterName = PrinterSelect.SelectedItem      'プリンターの選択
+        Catch ex As Exception
+        End Try
         If PrintDocument1.PrinterSettings.IsValid = False Then
             MessageBox.Show("プリンターが無効です", "プリンターエラーの通知", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
