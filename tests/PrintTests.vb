@@ -118,6 +118,8 @@ Public Class PrintTests
         Assert.Equal("R1", slips(0)(6))
         Assert.Equal({"OTHER", "R2"}, slips(1))
         Assert.Equal(2, Print(dir, Rec("R1"), Rec("R2"), "form:" & vbTab & "NoSuchLayout", Rec("R3")))
+        Assert.Equal(1, Print(dir, "form:" & vbTab & "NoSuchLayout", Rec("R1")))
+        Assert.Equal(1, Print(dir, "req:" & vbTab & "QN", Rec("R1")))
     End Sub
 
     <Fact>

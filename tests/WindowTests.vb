@@ -71,6 +71,28 @@ Public Class WindowTests
     End Sub
 
     <Fact>
+    Public Sub TheEditorStartsEmptyWithoutALayoutFileAndKeepsAnEditItCannotSave()
+        Dim dir = FreshCopy(), layouts = Path.Combine(dir, "Prnform.dat")
+        File.Delete(layouts)
+        Dim p = Start(dir, "formedit")
+        Dim editor = WaitTop("伝票様式データ編集")
+        Type(editor, "; new")
+        ' A locked layout file: an immutable file cannot be written, even by root.
+        File.WriteAllText(layouts, "")
+        Tool("chattr", "+i """ & layouts & """")
+        Try
+            Click(editor, "保存して閉じる")
+            Press("エラー通知", "OK")
+            Assert.NotNull(Top("伝票様式データ編集"))
+        Finally
+            Tool("chattr", "-i """ & layouts & """")
+        End Try
+        Click(editor, "保存して閉じる")
+        Assert.Equal(0, ExitCode(p))
+        Assert.Equal("; new", File.ReadAllText(layouts))
+    End Sub
+
+    <Fact>
     Public Sub NextAndPreviousLayoutSelectTheNeighbouringLayoutNames()
         Dim dir = FreshCopy(), layouts = Path.Combine(dir, "Prnform.dat")
         Dim p = Start(dir, "formedit")

@@ -231,6 +231,7 @@ Public Class Form1
 
         CommandInfo.Text = "コマンド = " & Func
 
+        If ProcInfo IsNot Nothing Then ProcInfo.Dispose()
         ProcInfo = Process.Start(Target, Func)
 
         ' The exit code can only be read after the tool exits, so this polls and pumps messages to

@@ -63,6 +63,8 @@ Public Class AboutForm
                                 MessageBoxOptions.DefaultDesktopOnly)
             End If
         Catch ex As Exception
+            MsgBox("著作・許諾等の表示が出来ませんでした。" & vbCrLf & _
+                    "MSG=" & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
         End Try
     End Sub
 

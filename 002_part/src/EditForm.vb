@@ -18,13 +18,16 @@ Public Class EditForm
         '
         '   様式データをロード
         '
-        r = New StreamReader(PrintFormatFile, System.Text.Encoding.Default)
-        Try
-            TextBox1.Text = r.ReadToEnd       '全体をTextBoxに読み込み
-        Catch ex
-            MessageBox.Show("様式データの読み込み時に不具合が発生しました。", "エラー通知", MessageBoxButtons.OK, MessageBoxIcon.Error)
-        End Try
-        r.Close()
+        ' Without a file yet the editor starts empty, and saving creates the file.
+        If File.Exists(PrintFormatFile) Then
+            r = New StreamReader(PrintFormatFile, System.Text.Encoding.Default)
+            Try
+                TextBox1.Text = r.ReadToEnd       '全体をTextBoxに読み込み
+            Catch ex
+                MessageBox.Show("様式データの読み込み時に不具合が発生しました。", "エラー通知", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End Try
+            r.Close()
+        End If
         ' Setting the text on load raises TextChanged, which sets the flag, so it is reset here to
         ' mean "changed since load".
         EditFlag = False
@@ -44,17 +47,20 @@ Public Class EditForm
         ' Dispatch is by control name, so the button names must stay exactly as written.
         Select Case CType(sender, Button).Name
             Case ("CloseCommand")
-                If File.Exists(PrintFormatFile) Then
-                    ' The current file is kept as .old, and any earlier backup is overwritten.
-                    File.Copy(PrintFormatFile, PrintFormatFile.Replace(".dat", ".old"), True)
-                End If
-                ' The file is written in the same default code page it was read with.
-                w = New StreamWriter(PrintFormatFile, False, System.Text.Encoding.Default)
+                ' A failed write is reported and the form stays open, so the edits are kept.
                 Try
+                    If File.Exists(PrintFormatFile) Then
+                        ' The current file is kept as .old, and any earlier backup is overwritten.
+                        File.Copy(PrintFormatFile, PrintFormatFile.Replace(".dat", ".old"), True)
+                    End If
+                    ' The file is written in the same default code page it was read with.
+                    w = New StreamWriter(PrintFormatFile, False, System.Text.Encoding.Default)
                     w.Write(TextBox1.Text)
+                    w.Close()
                 Catch ex
+                    MessageBox.Show("様式データの書き込み時に不具合が発生しました。", "エラー通知", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Exit Sub
                 End Try
-                w.Close()
                 Me.Close()
 
             Case ("ForwardCommand")
@@ -176,6 +182,14 @@ Public Class EditForm
 
         Loop
 
+        ' Without an init line the loop above has read the whole file, so the headers are read
+        ' from its start.
+        If initstring Is Nothing Then
+            FileClose(1)
+            FileOpen(1, PrintFormatFile, OpenMode.Input, OpenAccess.Read, OpenShare.Default, 1024)
+            c = 0
+        End If
+
         Do Until EOF(1)
 
             buffer = LineInput(1)
@@ -211,7 +225,10 @@ Public Class EditForm
         If TextBox1.Text <> "" Then
             ' The spinner allows 9 to 13 points and is read-only, so only its arrows change the
             ' size.
-            TextBox1.Font = New Font(TextBox1.Font.Name, Convert.ToSingle(NumericUpDown1.Value))
+            ' The replaced font is disposed unless it is the form's own, which TextBox1 starts with.
+            Dim OldFont As Font = TextBox1.Font
+            TextBox1.Font = New Font(OldFont.Name, Convert.ToSingle(NumericUpDown1.Value))
+            If OldFont IsNot Me.Font Then OldFont.Dispose()
         End If
     End Sub
 

@@ -50,7 +50,7 @@ Public Class PrintProcForm
         ' Index 0 is skipped. Prefixes are matched case-insensitively, but F= keeps the path's
         ' original case. Any argument without a known prefix is taken as the list file.
         For I = 1 To CommandLine.Length - 1 : Index = CommandLine(I).ToUpper
-            Select Case Index.Substring(0, 2)
+            Select Case Mid(Index, 1, 2)
                 Case "S="
                     ' MonthVal and YearVal are later passed as the start record and the record
                     ' count.
@@ -211,7 +211,7 @@ Public Class PrintProcForm
                 DataFile = New System.IO.StreamReader(TargetFileLabel.Text, System.Text.Encoding.GetEncoding("EUC-JP"))
             End If
 
-            DataView.Text = DataFile.ReadToEnd : Exit Sub
+            DataView.Text = DataFile.ReadToEnd : DataFile.Close() : Exit Sub
         End If
     End Sub
 
@@ -291,7 +291,7 @@ Public Class PrintProcForm
         End Select
 
         PrinterInitialize()
-        If FormStatusVal <> 0 Then Exit Sub
+        If FormStatusVal <> 0 Then DataFile.Close() : Exit Sub
 
         ListCounter = 0
         StartIndex = StartI
@@ -351,8 +351,9 @@ Public Class PrintProcForm
                         Case "form:"
                             LoadPrnFormat(ItemData(1))
                             ' A negative item count means the layout named on the "form:" line did
-                            ' not load.
-                            If NumberOfPrnFormItem < 0 Then FormStatusVal = ListCounter : Exit Sub       '様式ファイルの読込
+                            ' not load. Before the first record the error still names record 1, as 0
+                            ' would mean success.
+                            If NumberOfPrnFormItem < 0 Then FormStatusVal = Math.Max(ListCounter, 1) : Exit Sub       '様式ファイルの読込
                         Case "req:"
                             ' A "req:" line needs the keyword plus four fields.
                             If ItemData.Length > 4 Then
@@ -361,7 +362,7 @@ Public Class PrintProcForm
                                 ReqData(2) = ItemData(3)
                                 ReqData(3) = ItemData(4)
                             Else
-                                FormStatusVal = ListCounter : Exit Sub
+                                FormStatusVal = Math.Max(ListCounter, 1) : Exit Sub
                             End If
                         Case Else
                             'キーワードでない場合
@@ -706,6 +707,7 @@ Public Class PrintProcForm
         ' Blank values draw nothing and create no font.
         If MsgData.Trim = "" Then Exit Sub      '印字用データの長さが０の場合脱出
         MsgData = ReplaceHyphen(MsgData, HypSpace)
+        If PrinterFont IsNot Nothing Then PrinterFont.Dispose()
         PrinterFont = New Drawing.Font(PrinterFontName, FontSize)    'フォント設定
         ' A single line is drawn at (X, Y). Several lines are stacked LineSpace apart, so
         ' LineInterval 5 places them at Y, Y+5, Y+10. LineInterval 0 uses the height of "正" in the
