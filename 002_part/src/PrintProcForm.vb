@@ -460,17 +460,17 @@ Public Class PrintProcForm
     '印刷一端が終了
 
     Private Sub PrinterInitialize()
-        Dim I, BestIndex291, BestIndex254, BestIndex, BestIndex218 As Integer
+        Dim I, BestIndex300, BestIndex350, BestIndex400, BestIndex200 As Integer
         Dim BestIndex500, BestIndex550, BestIndex600, BestIndex650, BestIndex700, BestIndex750, BestIndex800, FitIndex, BestIndex900, BestIndex1000 As Integer
-        Dim BestIndexA4, BestIndex1030 As Integer
+        Dim BestIndexA4, BestIndex450 As Integer
         Dim SetIndex As Integer
         Dim GetPrinterInfo As System.Drawing.Printing.PaperSize
-        Dim Width, Height As Integer
+        Dim SlipWidth, SlipHeight As Integer
 
-        BestIndex291 = -1 : BestIndex254 = -1 : BestIndex = -1 : BestIndex218 = -1 : BestIndex500 = -1
+        BestIndex300 = -1 : BestIndex350 = -1 : BestIndex400 = -1 : BestIndex200 = -1 : BestIndex500 = -1
         BestIndex550 = -1 : BestIndex600 = -1 : BestIndex650 = -1 : BestIndex700 = -1 : BestIndex750 = -1
         BestIndex800 = -1 : FitIndex = -1 : BestIndex900 = -1 : BestIndex1000 = -1
-        BestIndexA4 = -1 : BestIndex1030 = -1
+        BestIndexA4 = -1 : BestIndex450 = -1
 
         ReDim PaperData(PrintDocument1.PrinterSettings.PaperSizes.Count - 1)
         For Each GetPrinterInfo In PrintDocument1.PrinterSettings.PaperSizes
@@ -480,19 +480,19 @@ Public Class PrintProcForm
 
         ' The 1000/254 factor turns millimetres into hundredths of an inch, the unit of PaperSize.
         ' A form height of 102 gives (100) * 1000 / 254 = 393.7, stored as 394.
-        Width = (FormSize.Width - 26) * 1000 / 254
-        Height = (FormSize.Height - 2) * 1000 / 254
+        SlipWidth = (FormSize.Width - 26) * 1000 / 254
+        SlipHeight = (FormSize.Height - 2) * 1000 / 254
         For I = 0 To PaperData.GetUpperBound(0)
-            If PaperData(I).Width >= Width Then     'Widthが伝票サイズを超えるものが対象
+            If PaperData(I).Width >= SlipWidth Then     'Widthが伝票サイズを超えるものが対象
                 ' Only exact paper heights match here, and for each height the last qualifying
                 ' paper wins.
                 Select Case PaperData(I).Height
                     Case 200
-                        BestIndex218 = I
+                        BestIndex200 = I
                     Case 300
-                        BestIndex291 = I
+                        BestIndex300 = I
                     Case 350
-                        BestIndex254 = I
+                        BestIndex350 = I
                     Case 500
                         BestIndex500 = I
                     Case 550
@@ -512,17 +512,17 @@ Public Class PrintProcForm
                     Case 1000
                         BestIndex1000 = I
                     Case 400
-                        BestIndex = I
+                        BestIndex400 = I
                     Case 450
-                        BestIndex1030 = I
+                        BestIndex450 = I
                 End Select
                 If PaperData(I).Kind = Drawing.Printing.PaperKind.A4 Then
                     BestIndexA4 = I
                 End If
-                ' A paper counts as a fit when its height is strictly between Height and Height +
-                ' 16. The last such paper in the list wins, and a fit overrides the fixed table
-                ' below.
-                If PaperData(I).Height > Height AndAlso PaperData(I).Height < Height + 16 Then
+                ' A paper counts as a fit when its height is strictly between SlipHeight and
+                ' SlipHeight + 16. The last such paper in the list wins, and a fit overrides the
+                ' fixed table below.
+                If PaperData(I).Height > SlipHeight AndAlso PaperData(I).Height < SlipHeight + 16 Then
                     FitIndex = I
                 End If
             End If
@@ -536,11 +536,11 @@ Public Class PrintProcForm
             ' When no fit is found, the form height picks a fixed paper height. If that paper is
             ' absent, or the height exceeds 255, SetIndex stays -1 and A4 is tried instead.
             Select Case FormSize.Height
-                Case Is <= 52 : SetIndex = BestIndex218
-                Case Is <= 78 : SetIndex = BestIndex291
-                Case Is <= 90 : SetIndex = BestIndex254
-                Case Is <= 103 : SetIndex = BestIndex
-                Case Is <= 116 : SetIndex = BestIndex1030
+                Case Is <= 52 : SetIndex = BestIndex200
+                Case Is <= 78 : SetIndex = BestIndex300
+                Case Is <= 90 : SetIndex = BestIndex350
+                Case Is <= 103 : SetIndex = BestIndex400
+                Case Is <= 116 : SetIndex = BestIndex450
                 Case Is <= 128 : SetIndex = BestIndex500
                 Case Is <= 141 : SetIndex = BestIndex550
                 Case Is <= 153 : SetIndex = BestIndex600
