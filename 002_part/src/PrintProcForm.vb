@@ -39,26 +39,24 @@ Public Class PrintProcForm
                           "Req_Post", "Req_Adrs", "Req_Phon"}
 
     Private Sub PrintProcForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim I, YearVal, MonthVal As Integer
-        Dim YearBaseStr, ListFileName As String
-        Dim Index As Object
+        Dim I, RecordCount, StartRecord As Integer
+        Dim CharSet, ListFileName As String
+        Dim Argument As Object
 
         Me.Text = ApplicationTitle & "　印刷処理"
         Me.Hide()
         'コマンドパラメーターの検査
-        YearBaseStr = "D"
+        CharSet = "D"
         ' Index 0 is skipped. Prefixes are matched case-insensitively, but F= keeps the path's
         ' original case. Any argument without a known prefix is taken as the list file.
-        For I = 1 To CommandLine.Length - 1 : Index = CommandLine(I).ToUpper
-            Select Case Mid(Index, 1, 2)
+        For I = 1 To CommandLine.Length - 1 : Argument = CommandLine(I).ToUpper
+            Select Case Mid(Argument, 1, 2)
                 Case "S="
-                    ' MonthVal and YearVal are later passed as the start record and the record
-                    ' count.
-                    MonthVal = Val(Index.Substring(2))
+                    StartRecord = Val(Argument.Substring(2))
                 Case "L="
-                    YearVal = Val(Index.Substring(2))
+                    RecordCount = Val(Argument.Substring(2))
                 Case "C="
-                    YearBaseStr = Index.Substring(2)
+                    CharSet = Argument.Substring(2)
                 Case "F="
                     ListFileName = CommandLine(I).Substring(2)
                 Case Else
@@ -102,15 +100,15 @@ Public Class PrintProcForm
                         End Try
                         TempFile.Close()
                         ListFileName = ListTempFile
-                        YearBaseStr = "U"
+                        CharSet = "U"
                     Else
                         If IO.File.Exists(ListFileName) = False Then FormStatusVal = -7 : Me.Close() : Exit Sub
                     End If
-                    If YearBaseStr = "U" OrElse YearBaseStr = "S" OrElse _
-                        YearBaseStr = "8" OrElse YearBaseStr = "D" OrElse _
-                        YearBaseStr <> "J" OrElse YearBaseStr <> "E" Then
+                    If CharSet = "U" OrElse CharSet = "S" OrElse _
+                        CharSet = "8" OrElse CharSet = "D" OrElse _
+                        CharSet <> "J" OrElse CharSet <> "E" Then
                         StartDate = Now
-                        ListPrintProc(ListFileName, YearBaseStr, MonthVal, YearVal)
+                        ListPrintProc(ListFileName, CharSet, StartRecord, RecordCount)
                     Else
                         FormStatusVal = -5
                     End If
