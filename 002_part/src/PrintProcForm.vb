@@ -430,7 +430,7 @@ Public Class PrintProcForm
     ''' inclusive, shifted by the form offset.
     ''' </summary>
     Private Sub PrintOutOneData(ByVal sender As Object, ByVal SystemEvent As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
-        Dim I, I2 As Integer
+        Dim I As Integer
 
         ' And binds tighter than OrElse, so the PrintCounter > 5 cap applies only when
         ' ApplicationEnableFlag is False. The other two conditions stop output on their own.
@@ -444,8 +444,7 @@ Public Class PrintProcForm
         ' The drawing helpers use this Graphics, which belongs to the current page only.
         PrinterTempObject = SystemEvent.Graphics
 
-        For I2 = 0 To NumberOfPrnFormItem
-            I = I2
+        For I = 0 To NumberOfPrnFormItem
             AddPrintForm(PrnFormData(I).LocX + FormOffsetX, _
                          PrnFormData(I).LocY + FormOffsetY, _
                          PrnFormData(I).PrnItem, _
@@ -598,7 +597,6 @@ Public Class PrintProcForm
         Dim MsgPtr As Integer
         Dim I_str As String
         Dim YearVal As Integer
-        Dim PRTizi As Drawing.SizeF
         Dim DT As Date
 
 
@@ -717,8 +715,7 @@ Public Class PrintProcForm
                 PrnSetMessageProc(X, Y, MsgData, Interval, HypSpace)
             Case Else
                 If LineInterval = 0 Then
-                    PRTizi = PrinterTempObject.MeasureString("正", PrinterFont)
-                    LineSpace = PRTizi.Height
+                    LineSpace = PrinterTempObject.MeasureString("正", PrinterFont).Height
                 Else
                     LineSpace = LineInterval       '行間を字間にする
                 End If
@@ -747,8 +744,6 @@ Public Class PrintProcForm
     Private Sub PrnSetMessageProc(ByVal LocX As Single, ByVal LocY As Single, ByVal MsgData As String, ByVal Interval As Single, ByVal HypSpace As Single)
         Dim I As Integer
         Dim PrintStr As String
-        Dim TIZplu As Drawing.SizeF
-        Dim Xdash As Single
 
         ' 最初に文字間隔を空ける印刷処理でない場合、文字列を一括印刷
         If Interval = 0 AndAlso MsgData.IndexOf(Chr(29)) = -1 Then
@@ -764,9 +759,7 @@ Public Class PrintProcForm
                 Else
                     PrinterTempObject.DrawString(PrintStr, PrinterFont, Drawing.Brushes.Black, LocX, LocY)
                     If Interval = 0 Then
-                        Xdash = LocX
-                        TIZplu = PrinterTempObject.MeasureString(PrintStr, PrinterFont)
-                        LocX = Xdash + TIZplu.Width  '１文字単位で印字するときの文字間隔
+                        LocX += PrinterTempObject.MeasureString(PrintStr, PrinterFont).Width  '１文字単位で印字するときの文字間隔
                     Else
                         LocX += Interval
                     End If
