@@ -51,7 +51,7 @@ Module Module1
     Friend PrintContinueMode As Boolean
 
     Friend PrinterResolution As Printing.PrinterResolutionKind()
-    Friend PrinterTempObject As System.Drawing.Graphics
+    Friend PrinterGraphics As System.Drawing.Graphics
 
     Friend PrintDataObject As Object
     Friend DataFindFlag As Boolean

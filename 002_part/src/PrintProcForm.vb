@@ -313,7 +313,7 @@ Public Class PrintProcForm
     Private Sub PrintQueryProc(ByVal sendr As Object, ByVal qev As System.Drawing.Printing.QueryPageSettingsEventArgs) Handles PrintDocument1.QueryPageSettings
         Dim Command, MsgData As String
         Dim I As Integer
-        Dim SDatet As Date
+        Dim ParsedDate As Date
 
         PageWriteEnable = True
         If PrintContinueMode = True Then
@@ -380,7 +380,7 @@ Public Class PrintProcForm
                                             ItemData(0) = StartDate.ToShortDateString
                                         Else
                                             Try
-                                                SDatet = DateValue(ItemData(0))
+                                                ParsedDate = DateValue(ItemData(0))
                                             Catch ex As Exception
                                                 FormStatusVal = ListCounter : Exit Sub
                                             End Try
@@ -396,7 +396,7 @@ Public Class PrintProcForm
                                             ItemData(1) = If(ItemData(0) = "", "", DateValue(ItemData(0)).AddDays(Val(ItemData(1))).ToShortDateString)
                                         Else
                                             Try
-                                                SDatet = DateValue(ItemData(1))
+                                                ParsedDate = DateValue(ItemData(1))
                                             Catch ex As Exception
                                                 FormStatusVal = ListCounter : Exit Sub
                                             End Try
@@ -442,7 +442,7 @@ Public Class PrintProcForm
         ' millimetres.
         SystemEvent.Graphics.PageUnit = GraphicsUnit.Millimeter
         ' The drawing helpers use this Graphics, which belongs to the current page only.
-        PrinterTempObject = SystemEvent.Graphics
+        PrinterGraphics = SystemEvent.Graphics
 
         For I = 0 To NumberOfPrnFormItem
             AddPrintForm(PrnFormData(I).LocX + FormOffsetX, _
@@ -590,21 +590,21 @@ Public Class PrintProcForm
         Dim I As Integer
         Dim Ypos As Single
         Dim MsgData As String
-        Dim STRs() As String
-        Dim LineCount, LineIndex As Integer
+        Dim Lines() As String
+        Dim LastField, LineIndex As Integer
         Dim LineSpace As Single
 
         Dim MsgPtr As Integer
-        Dim I_str As String
-        Dim YearVal As Integer
+        Dim ItemKey As String
+        Dim DateVal As Integer
         Dim DT As Date
 
 
-        LineCount = ItemData.GetUpperBound(0)
+        LastField = ItemData.GetUpperBound(0)
 
         MsgData = ""
-        I_str = StrData.ToLower       'itemdataのデータを全て小文字に統一
-        Select Case I_str
+        ItemKey = StrData.ToLower       'itemdataのデータを全て小文字に統一
+        Select Case ItemKey
             Case "size"
                 MsgData = ""
             Case "offset"
@@ -625,20 +625,20 @@ Public Class PrintProcForm
                     DT = DateValue(ItemData(0))
                     ' The year equal to YearBase prints as 1. PadLeft(2) right-aligns single
                     ' digits, so 5 prints as " 5".
-                    YearVal = DT.Year - YearBase + 1
-                    MsgData = YearVal.ToString.PadLeft(2)
+                    DateVal = DT.Year - YearBase + 1
+                    MsgData = DateVal.ToString.PadLeft(2)
                 End If
             Case "date_mm"
                 If ItemData(0) <> "" Then
                     DT = DateValue(ItemData(0))
-                    YearVal = DT.Month
-                    MsgData = YearVal.ToString.PadLeft(2)
+                    DateVal = DT.Month
+                    MsgData = DateVal.ToString.PadLeft(2)
                 End If
             Case "date_dd"
                 If ItemData(0) <> "" Then
                     DT = DateValue(ItemData(0))
-                    YearVal = DT.Day
-                    MsgData = YearVal.ToString.PadLeft(2)
+                    DateVal = DT.Day
+                    MsgData = DateVal.ToString.PadLeft(2)
                 End If
             Case "deli_yy"
                 If ItemData(1) <> "" Then
@@ -653,20 +653,20 @@ Public Class PrintProcForm
             Case "deli_ww"      '出荷年を和暦で表示（西暦表示に非対応）
                 If ItemData(1) <> "" Then
                     DT = DateValue(ItemData(1))
-                    YearVal = DT.Year - YearBase + 1
-                    MsgData = YearVal.ToString.PadLeft(2)
+                    DateVal = DT.Year - YearBase + 1
+                    MsgData = DateVal.ToString.PadLeft(2)
                 End If
             Case "deli_mm"
                 If ItemData(1) <> "" Then
                     DT = DateValue(ItemData(1))
-                    YearVal = DT.Month
-                    MsgData = YearVal.ToString.PadLeft(2)
+                    DateVal = DT.Month
+                    MsgData = DateVal.ToString.PadLeft(2)
                 End If
             Case "deli_dd"
                 If ItemData(1) <> "" Then
                     DT = DateValue(ItemData(1))
-                    YearVal = DT.Day
-                    MsgData = YearVal.ToString.PadLeft(2)
+                    DateVal = DT.Day
+                    MsgData = DateVal.ToString.PadLeft(2)
                 End If
             Case "rec_name" : MsgData = ItemData(2)
             Case "rec_post" : MsgData = ItemData(3)
@@ -684,13 +684,13 @@ Public Class PrintProcForm
 
             Case Else
                 '文字の処理が上記以外の場合
-                If I_str.IndexOf("mark:") <> -1 Then
-                    For I = 13 To LineCount
-                        If I_str = ItemData(I).ToLower Then MsgData = "○"
+                If ItemKey.IndexOf("mark:") <> -1 Then
+                    For I = 13 To LastField
+                        If ItemKey = ItemData(I).ToLower Then MsgData = "○"
                     Next
-                ElseIf I_str.IndexOf("opt:") <> -1 Then        'オプション欄の処理
-                    For I = 13 To LineCount
-                        If ItemData(I).ToLower.IndexOf(I_str) <> -1 Then
+                ElseIf ItemKey.IndexOf("opt:") <> -1 Then        'オプション欄の処理
+                    For I = 13 To LastField
+                        If ItemData(I).ToLower.IndexOf(ItemKey) <> -1 Then
                             MsgPtr = ItemData(I).IndexOf("=")
                             If MsgPtr < ItemData(I).Length - 1 Then MsgData = ItemData(I).Substring(MsgPtr + 1)
                         End If
@@ -708,20 +708,20 @@ Public Class PrintProcForm
         ' A single line is drawn at (X, Y). Several lines are stacked LineSpace apart, so
         ' LineInterval 5 places them at Y, Y+5, Y+10. LineInterval 0 uses the height of "正" in the
         ' current font.
-        STRs = MsgData.Split(Chr(13))
-        LineIndex = STRs.GetUpperBound(0)
+        Lines = MsgData.Split(Chr(13))
+        LineIndex = Lines.GetUpperBound(0)
         Select Case LineIndex
             Case -1, 0
                 PrnSetMessageProc(X, Y, MsgData, Interval, HypSpace)
             Case Else
                 If LineInterval = 0 Then
-                    LineSpace = PrinterTempObject.MeasureString("正", PrinterFont).Height
+                    LineSpace = PrinterGraphics.MeasureString("正", PrinterFont).Height
                 Else
                     LineSpace = LineInterval       '行間を字間にする
                 End If
                 For I = 0 To LineIndex
                     Ypos = Y + LineSpace * I
-                    MsgData = STRs(I)
+                    MsgData = Lines(I)
                     PrnSetMessageProc(X, Ypos, MsgData, Interval, HypSpace)
                 Next
         End Select
@@ -732,8 +732,8 @@ Public Class PrintProcForm
     ''' them. Any other value replaces them with a Chr(29) marker, which PrnSetMessageProc turns
     ''' into a gap of HypSpace. Both ASCII and full-width hyphens are handled.
     ''' </summary>
-    Private Function ReplaceHyphen(ByRef Msg As String, ByVal SV As Single) As String
-        Select Case SV
+    Private Function ReplaceHyphen(ByRef Msg As String, ByVal HypSpace As Single) As String
+        Select Case HypSpace
             Case 0 : Return Msg
             Case -1 : Return Msg.Replace("-", " ").Replace("－", "　")
             Case -2 : Return Msg.Replace("-", "").Replace("－", "")
@@ -747,7 +747,7 @@ Public Class PrintProcForm
 
         ' 最初に文字間隔を空ける印刷処理でない場合、文字列を一括印刷
         If Interval = 0 AndAlso MsgData.IndexOf(Chr(29)) = -1 Then
-            PrinterTempObject.DrawString(MsgData, PrinterFont, Drawing.Brushes.Black, LocX, LocY)
+            PrinterGraphics.DrawString(MsgData, PrinterFont, Drawing.Brushes.Black, LocX, LocY)
         Else        '文字間隔を開ける印刷か、ハイフン処理を行う印刷の場合
             ' With Interval 4, "ABC" is drawn at LocX, LocX+4 and LocX+8. With Interval 0 each
             ' character advances by its measured width, and a Chr(29) marker only advances by
@@ -757,9 +757,9 @@ Public Class PrintProcForm
                 If PrintStr = Chr(29) Then
                     LocX += HypSpace
                 Else
-                    PrinterTempObject.DrawString(PrintStr, PrinterFont, Drawing.Brushes.Black, LocX, LocY)
+                    PrinterGraphics.DrawString(PrintStr, PrinterFont, Drawing.Brushes.Black, LocX, LocY)
                     If Interval = 0 Then
-                        LocX += PrinterTempObject.MeasureString(PrintStr, PrinterFont).Width  '１文字単位で印字するときの文字間隔
+                        LocX += PrinterGraphics.MeasureString(PrintStr, PrinterFont).Width  '１文字単位で印字するときの文字間隔
                     Else
                         LocX += Interval
                     End If
