@@ -121,13 +121,13 @@ Public Class PrintProcForm
     Private Sub DefPrinterSet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DefPrinterSet.Click
         ConfigData.PrinterName = PrinterSelect.SelectedItem
         SaveConfigFile()
-        MessageBox.Show(ConfigData.PrinterName & "を" & Chr(13) & Chr(10) & "標準のプリンターに設定しました。", "処理終了の通知", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        MessageBox.Show(ConfigData.PrinterName & "を" & vbCrLf & "標準のプリンターに設定しました。", "処理終了の通知", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
     Private Sub DefFormSet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DefFormSet.Click
         ConfigData.FormName = FormSelect.SelectedItem
         SaveConfigFile()
-        MessageBox.Show(ConfigData.FormName & "を" & Chr(13) & Chr(10) & "標準の伝票様式に設定しました。", "処理終了の通知", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        MessageBox.Show(ConfigData.FormName & "を" & vbCrLf & "標準の伝票様式に設定しました。", "処理終了の通知", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
     '全てのイベント処理
@@ -228,7 +228,7 @@ Public Class PrintProcForm
         MakePrnFormIndex()      '様式インデックスの作成
         If FormStatusVal = -8 Then
             FontErrorInfo.Show()
-            MessageBox.Show(PrinterFontName & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "指定のフォントが見当たりません。", "フォント指定エラーの通知", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(PrinterFontName & vbCrLf & vbCrLf & "指定のフォントが見当たりません。", "フォント指定エラーの通知", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
 
         MakePrinterList(MsgData)          'プリンター一覧の作成
@@ -335,8 +335,8 @@ Public Class PrintProcForm
                 Else
                     ' A literal backslash-n in the data becomes CR, which AddPrintForm splits into
                     ' separate printed lines.
-                    MsgData = MsgData.Replace("\n", Chr(13))
-                    ItemData = MsgData.Split(Chr(9))
+                    MsgData = MsgData.Replace("\n", ControlChars.Cr)
+                    ItemData = MsgData.Split(ControlChars.Tab)
 
                     ' Fields are trimmed, so surrounding spaces never reach the slip, and keywords
                     ' match in any case.
@@ -708,7 +708,7 @@ Public Class PrintProcForm
         ' A single line is drawn at (X, Y). Several lines are stacked LineSpace apart, so
         ' LineInterval 5 places them at Y, Y+5, Y+10. LineInterval 0 uses the height of "正" in the
         ' current font.
-        Lines = MsgData.Split(Chr(13))
+        Lines = MsgData.Split(ControlChars.Cr)
         LineIndex = Lines.GetUpperBound(0)
         Select Case LineIndex
             Case -1, 0
