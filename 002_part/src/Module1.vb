@@ -196,7 +196,6 @@ Module Module1
     Sub PrnFormItemReport()
         Dim Res As String
         Dim VariseNo As Integer
-        Dim TmpItem As String
         Dim SelectFormName As String
 
         If CommandLine.Length = 1 Then
@@ -230,11 +229,10 @@ Module Module1
         ' Items occupy 0 through NumberOfPrnFormItem inclusive; an unknown layout leaves -1, so
         ' nothing is appended.
         For VariseNo = 0 To NumberOfPrnFormItem
-            TmpItem = Res + vbCrLf + PrnFormData(VariseNo).PrnItem + ", " _
+            Res = Res + vbCrLf + PrnFormData(VariseNo).PrnItem + ", " _
              + PrnFormData(VariseNo).LocX.ToString + ", " + PrnFormData(VariseNo).LocY.ToString _
              + ", " + PrnFormData(VariseNo).FontSize.ToString + ", " + PrnFormData(VariseNo).Interval.ToString _
              + ", " + PrnFormData(VariseNo).HypSpace.ToString + ", " + PrnFormData(VariseNo).LineInterval.ToString
-            Res = TmpItem
         Next
 
         Clipboard.SetDataObject(Res, True)
@@ -242,14 +240,12 @@ Module Module1
 
     'プリンター選択コマンド
     Sub PrinterSelectProc()
-        Dim TmpItem As String
         Dim PS As System.Drawing.Printing.PrinterSettings
 
         If CommandLine.Length = 1 Then '古典
             ' Appending "" turns a Nothing name into an empty string, so SetDataObject never
             ' receives Nothing.
-            TmpItem = ConfigData.PrinterName + ""
-            Clipboard.SetDataObject(TmpItem, True)
+            Clipboard.SetDataObject(ConfigData.PrinterName + "", True)
         Else
             PS = New System.Drawing.Printing.PrinterSettings
 
