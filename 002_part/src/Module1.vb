@@ -84,7 +84,7 @@ Module Module1
     Public Function Main(ByVal Commands() As String) As Integer
         Dim Vn As Integer
         Dim Ver As System.Diagnostics.FileVersionInfo
-        Dim MM As String
+        Dim CommandName As String
         Dim RegData As Microsoft.Win32.RegistryKey
         Dim ProductKeyStr As String = Nothing
         Dim SttTime As DateTime
@@ -157,22 +157,22 @@ Module Module1
             Application.Run(New ControlPanel)
             Return 0
         Else
-            MM = Commands(0).ToLower()
-            If MM = "prnrep" Then
+            CommandName = Commands(0).ToLower()
+            If CommandName = "prnrep" Then
                 PrinterReportProc()
-            ElseIf MM = "formrep" Then
+            ElseIf CommandName = "formrep" Then
                 FormatReportProc()
-            ElseIf MM = "prnsel" Then
+            ElseIf CommandName = "prnsel" Then
                 PrinterSelectProc()
-            ElseIf MM = "formsel" Then
+            ElseIf CommandName = "formsel" Then
                 FormatSelectProc()
-            ElseIf MM = "itemrep" Then
+            ElseIf CommandName = "itemrep" Then
                 PrnFormItemReport()
-            ElseIf MM = "formedit" Then
+            ElseIf CommandName = "formedit" Then
                 Application.Run(New EditForm)
-            ElseIf MM = "print" Then
+            ElseIf CommandName = "print" Then
                 Application.Run(New PrintProcForm)
-            ElseIf MM = "menu" Then
+            ElseIf CommandName = "menu" Then
                 Application.Run(New ControlPanel)
             Else
                 ' Exit code -1 means an unknown command. Other codes set elsewhere: -3 no layout
@@ -195,7 +195,7 @@ Module Module1
     '項目名一覧取得コマンド
     Sub PrnFormItemReport()
         Dim Res As String
-        Dim VariseNo As Integer
+        Dim Index As Integer
         Dim SelectFormName As String
 
         If CommandLine.Length = 1 Then
@@ -208,15 +208,15 @@ Module Module1
 
         If FormStatusVal <> 0 Then Return
 
-        For VariseNo = 0 To NumberOfPrnForm - 1
-            If PrnFormIndex(VariseNo).FormName = SelectFormName Then
+        For Index = 0 To NumberOfPrnForm - 1
+            If PrnFormIndex(Index).FormName = SelectFormName Then
                 Exit For
             End If
         Next
 
         ' A For loop that finishes without Exit For leaves its counter at NumberOfPrnForm, so this
         ' also catches an empty index (0 = 0).
-        If VariseNo = NumberOfPrnForm Then
+        If Index = NumberOfPrnForm Then
             FormStatusVal = -20
             Return
         End If
@@ -228,11 +228,11 @@ Module Module1
 
         ' Items occupy 0 through NumberOfPrnFormItem inclusive; an unknown layout leaves -1, so
         ' nothing is appended.
-        For VariseNo = 0 To NumberOfPrnFormItem
-            Res = Res + vbCrLf + PrnFormData(VariseNo).PrnItem + ", " _
-             + PrnFormData(VariseNo).LocX.ToString + ", " + PrnFormData(VariseNo).LocY.ToString _
-             + ", " + PrnFormData(VariseNo).FontSize.ToString + ", " + PrnFormData(VariseNo).Interval.ToString _
-             + ", " + PrnFormData(VariseNo).HypSpace.ToString + ", " + PrnFormData(VariseNo).LineInterval.ToString
+        For Index = 0 To NumberOfPrnFormItem
+            Res = Res + vbCrLf + PrnFormData(Index).PrnItem + ", " _
+             + PrnFormData(Index).LocX.ToString + ", " + PrnFormData(Index).LocY.ToString _
+             + ", " + PrnFormData(Index).FontSize.ToString + ", " + PrnFormData(Index).Interval.ToString _
+             + ", " + PrnFormData(Index).HypSpace.ToString + ", " + PrnFormData(Index).LineInterval.ToString
         Next
 
         Clipboard.SetDataObject(Res, True)
@@ -266,7 +266,7 @@ Module Module1
 
     'フォーマット選択コマンド
     Sub FormatSelectProc()
-        Dim VariseNo As Integer
+        Dim Index As Integer
 
         If CommandLine.Length = 1 Then '古典
             Clipboard.SetDataObject(ConfigData.FormName + "", True)
@@ -274,13 +274,13 @@ Module Module1
             MakePrnFormIndex()
             If FormStatusVal <> 0 Then Return
 
-            For VariseNo = 0 To NumberOfPrnForm - 1
-                If PrnFormIndex(VariseNo).FormName = CommandLine(1) Then
+            For Index = 0 To NumberOfPrnForm - 1
+                If PrnFormIndex(Index).FormName = CommandLine(1) Then
                     Exit For
                 End If
             Next
 
-            If VariseNo = NumberOfPrnForm Then
+            If Index = NumberOfPrnForm Then
                 FormStatusVal = -20
             Else
                 ConfigData.FormName = CommandLine(1)
@@ -293,9 +293,9 @@ Module Module1
     'プリンタレポートコマンド
     Sub PrinterReportProc()
         Dim PrinterList() As String = Nothing
-        Dim TmpMM As String = ""
+        Dim ReportText As String = ""
         Dim MaxItem As Integer
-        Dim VariseNo As Integer
+        Dim Index As Integer
         Dim PrintStream As StreamWriter
 
         MakePrinterList(PrinterList)
@@ -305,22 +305,22 @@ Module Module1
         If PrinterList(0) <> "" Then
             MaxItem = PrinterList.GetUpperBound(0)
 
-            For VariseNo = 0 To MaxItem
-                TmpMM += PrinterList(VariseNo)
-                If VariseNo <> MaxItem Then
-                    TmpMM += vbCrLf
+            For Index = 0 To MaxItem
+                ReportText += PrinterList(Index)
+                If Index <> MaxItem Then
+                    ReportText += vbCrLf
                 End If
             Next
         End If
 
         If CommandLine.Length = 1 OrElse CommandLine(1).ToLower() = "clip" Then
-            Clipboard.SetDataObject(TmpMM, True)
+            Clipboard.SetDataObject(ReportText, True)
         Else
             ' The target file is overwritten, not appended to, and is written in the system ANSI
             ' code page.
             Try
                 PrintStream = New StreamWriter(CommandLine(1), False, Encoding.Default)
-                PrintStream.Write(TmpMM)
+                PrintStream.Write(ReportText)
             Catch ex As Exception
                 FormStatusVal = -6
             End Try
@@ -330,24 +330,24 @@ Module Module1
 
     '印刷書式一覧レポートコマンド
     Sub FormatReportProc()
-        Dim TmpMM As String = ""
-        Dim VariseNo As Integer
+        Dim ReportText As String = ""
+        Dim Index As Integer
         Dim PrintStream As StreamWriter
 
         MakePrnFormIndex()
         If FormStatusVal <> 0 Then Return
 
-        For VariseNo = 0 To NumberOfPrnForm - 1
-            If VariseNo > 0 Then TmpMM += vbCrLf
-            TmpMM += PrnFormIndex(VariseNo).FormName
+        For Index = 0 To NumberOfPrnForm - 1
+            If Index > 0 Then ReportText += vbCrLf
+            ReportText += PrnFormIndex(Index).FormName
         Next
 
         If CommandLine.Length = 1 OrElse CommandLine(1).ToLower() = "clip" Then
-            Clipboard.SetDataObject(TmpMM, True)
+            Clipboard.SetDataObject(ReportText, True)
         Else
             Try
                 PrintStream = New StreamWriter(CommandLine(1), False, Encoding.Default)
-                PrintStream.Write(TmpMM)
+                PrintStream.Write(ReportText)
             Catch ex As Exception
                 FormStatusVal = -6
             End Try
@@ -407,7 +407,7 @@ Module Module1
 
     Sub MakePrnFormIndex()
         Dim TmpVal As String
-        Dim VariseNo As Integer
+        Dim Index As Integer
         Dim LineNo As Integer = 0
         Dim FindPrnDefineFlag As Integer
         Dim SearchFlag As Integer
@@ -426,7 +426,7 @@ Module Module1
 
         DataReader = New IO.StreamReader(PrintFormatFile, Encoding.Default, False)
 
-        VariseNo = 0
+        Index = 0
         FindPrnDefineFlag = 0
         ' Reads only until both init: (bit 1) and year_base: (bit 2) have been seen. Layout
         ' headers must come after both lines, or the second loop never sees them.
@@ -505,7 +505,7 @@ Module Module1
             TmpVal = TmpVal.Trim
 
             If TmpVal.StartsWith("[") Then
-                With PrnFormIndex(VariseNo)
+                With PrnFormIndex(Index)
                     ' Drops the first and last character, e.g. "[Slip A]" → "Slip A". EntryPoint
                     ' is the 1-based line number of the header.
                     .FormName = Mid(TmpVal, 2, Len(TmpVal) - 2).Trim
@@ -513,18 +513,18 @@ Module Module1
                     .HeadCharacter = .FormName.Substring(0, 1)
                     .NumberOfData = 0
                 End With
-                VariseNo += 1
+                Index += 1
             End If
-        Loop Until VariseNo >= MaxFormIndex
+        Loop Until Index >= MaxFormIndex
 
         DataReader.Close()
 
-        NumberOfPrnForm = VariseNo
+        NumberOfPrnForm = Index
     End Sub
 
     Sub LoadPrnFormat(ByVal FormName As String)
         Dim tmpVal As String
-        Dim VariseNo As Integer
+        Dim Index As Integer
         Dim TmpSplit As String()
         Dim SplitCount As Integer
         Dim SeparatePoint As Integer
@@ -550,7 +550,7 @@ Module Module1
             End If
         Loop While tmpVal.Trim() <> FormName
 
-        VariseNo = 0
+        Index = 0
 
         Do
             tmpVal = DataReader.ReadLine
@@ -572,7 +572,7 @@ Module Module1
             ' Needs at least name, X and Y; blank lines and one- or two-field lines are skipped
             ' without using a slot.
             If SplitCount >= 2 Then
-                With PrnFormData(VariseNo)
+                With PrnFormData(Index)
                     .PrnItem = TmpSplit(0).Trim()
                     ' The init: printer offset is added to every row, including the "size" and
                     ' "offset" rows read below.
@@ -588,14 +588,14 @@ Module Module1
                     If SplitCount > 5 Then .LineInterval = CSng(Val(TmpSplit(6)))
                 End With
 
-                VariseNo += 1
+                Index += 1
             End If
 
-        Loop Until VariseNo >= MaxFormItem
+        Loop Until Index >= MaxFormItem
 
         DataReader.Close()
         NowPrnFormName = FormName
-        NumberOfPrnFormItem = VariseNo - 1
+        NumberOfPrnFormItem = Index - 1
 
         FormSize = New SizeF(0, 0)
         For SizeNo = 0 To NumberOfPrnFormItem
@@ -621,7 +621,7 @@ Module Module1
     End Sub
 
     Sub MakePrinterList(ByRef ListArray() As String)
-        Dim VariseNo As Integer
+        Dim Index As Integer
         Dim HiPointer As Integer = System.Drawing.Printing.PrinterSettings.InstalledPrinters.Count - 1
 
         If HiPointer < 0 Then
@@ -630,8 +630,8 @@ Module Module1
             ReDim ListArray(0)
         Else
             ReDim ListArray(HiPointer)
-            For VariseNo = 0 To HiPointer
-                ListArray(VariseNo) = System.Drawing.Printing.PrinterSettings.InstalledPrinters.Item(VariseNo).ToString
+            For Index = 0 To HiPointer
+                ListArray(Index) = System.Drawing.Printing.PrinterSettings.InstalledPrinters.Item(Index).ToString
             Next
         End If
     End Sub
