@@ -24,7 +24,7 @@ Public Class Form1
         Application.DoEvents()
 
         'プログラムの存在するパス
-        Target = Application.StartupPath & "\DeliverySlip.exe"
+        Target = Application.StartupPath & "\" & TargetEXE
 
         If Not System.IO.File.Exists(Target) Then
 
@@ -37,7 +37,7 @@ Public Class Form1
                 End
             End If
 
-            OpenFileDialog1.Filter = "実行ファイル|DeliverySlip.exe"
+            OpenFileDialog1.Filter = "実行ファイル|" & TargetEXE
             OpenFileDialog1.FilterIndex = 0
             OpenFileDialog1.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles)
             OpenFileDialog1.FileName = TargetEXE
