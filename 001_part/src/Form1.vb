@@ -96,13 +96,13 @@ Public Class Form1
 
     Private Sub prnrep_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles prnrep.Click
 
-        Dim Style As Boolean
+        Dim ViaClipboard As Boolean
 
-        Style = PrinterListClip.Checked   '(クリップボード経由=True, ファイル経由=False)
+        ViaClipboard = PrinterListClip.Checked   '(クリップボード経由=True, ファイル経由=False)
 
         PrinterListInfo.Text = "" : PrinterList.Items.Clear()
 
-        If Style Then
+        If ViaClipboard Then
             TempStr = ""
         Else
             If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
@@ -113,7 +113,7 @@ Public Class Form1
         ' output on the clipboard.
         If ProcessProc("prnrep " & TempStr) <> 0 Then Exit Sub
 
-        If Style Then
+        If ViaClipboard Then
             TempStr = Clipboard.GetDataObject().GetData(DataFormats.Text, True)
             PrinterListInfo.Text = "クリップボード経由"
         Else
@@ -148,13 +148,13 @@ Public Class Form1
 
     Private Sub formrep_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles formrep.Click
 
-        Dim Style As Boolean
+        Dim ViaClipboard As Boolean
 
-        Style = FormListClip.Checked   '(クリップボード経由=True, ファイル経由=False)
+        ViaClipboard = FormListClip.Checked   '(クリップボード経由=True, ファイル経由=False)
 
         FormListInfo.Text = "" : FormList.Items.Clear()
 
-        If Style Then
+        If ViaClipboard Then
             TempStr = ""
         Else
             If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
@@ -163,7 +163,7 @@ Public Class Form1
 
         If ProcessProc("formrep " & TempStr) <> 0 Then Exit Sub
 
-        If Style Then
+        If ViaClipboard Then
             TempStr = Clipboard.GetDataObject().GetData(DataFormats.Text, True)
             FormListInfo.Text = "クリップボード経由"
         Else
