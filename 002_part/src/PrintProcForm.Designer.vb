@@ -22,7 +22,7 @@ Partial Class PrintProcForm
     Friend WithEvents PrinterSelect As System.Windows.Forms.ComboBox
     Friend WithEvents FormSelect As System.Windows.Forms.ComboBox
     Friend WithEvents CloseCommand As System.Windows.Forms.Button
-    Friend WithEvents FileOPenCommand As System.Windows.Forms.Button
+    Friend WithEvents FileOpenCommand As System.Windows.Forms.Button
     Friend WithEvents PrintCommand As System.Windows.Forms.Button
     Friend WithEvents TargetFileLabel As System.Windows.Forms.Label
     Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
@@ -47,7 +47,7 @@ Partial Class PrintProcForm
         Me.PrinterSelect = New System.Windows.Forms.ComboBox()
         Me.FormSelect = New System.Windows.Forms.ComboBox()
         Me.CloseCommand = New System.Windows.Forms.Button()
-        Me.FileOPenCommand = New System.Windows.Forms.Button()
+        Me.FileOpenCommand = New System.Windows.Forms.Button()
         Me.PrintCommand = New System.Windows.Forms.Button()
         Me.TargetFileLabel = New System.Windows.Forms.Label()
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog()
@@ -95,14 +95,14 @@ Partial Class PrintProcForm
         Me.CloseCommand.Text = "閉じる"
         Me.ToolTip1.SetToolTip(Me.CloseCommand, "このパネルを閉じます。")
         '
-        'FileOPenCommand
+        'FileOpenCommand
         '
-        Me.FileOPenCommand.Location = New System.Drawing.Point(585, 20)
-        Me.FileOPenCommand.Name = "FileOPenCommand"
-        Me.FileOPenCommand.Size = New System.Drawing.Size(95, 25)
-        Me.FileOPenCommand.TabIndex = 3
-        Me.FileOPenCommand.Text = "ファイル選択"
-        Me.ToolTip1.SetToolTip(Me.FileOPenCommand, "印刷対象のファイルを指定します。")
+        Me.FileOpenCommand.Location = New System.Drawing.Point(585, 20)
+        Me.FileOpenCommand.Name = "FileOpenCommand"
+        Me.FileOpenCommand.Size = New System.Drawing.Size(95, 25)
+        Me.FileOpenCommand.TabIndex = 3
+        Me.FileOpenCommand.Text = "ファイル選択"
+        Me.ToolTip1.SetToolTip(Me.FileOpenCommand, "印刷対象のファイルを指定します。")
         '
         'PrintCommand
         '
@@ -264,7 +264,7 @@ Partial Class PrintProcForm
         Me.Controls.Add(Me.CharCodeSelect)
         Me.Controls.Add(Me.TargetFileLabel)
         Me.Controls.Add(Me.PrintCommand)
-        Me.Controls.Add(Me.FileOPenCommand)
+        Me.Controls.Add(Me.FileOpenCommand)
         Me.Controls.Add(Me.CloseCommand)
         Me.Controls.Add(Me.FormSelect)
         Me.Controls.Add(Me.PrinterSelect)

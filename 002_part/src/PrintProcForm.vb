@@ -173,7 +173,7 @@ Public Class PrintProcForm
         End If
     End Sub
 
-    Private Sub FileOPenCommand_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileOPenCommand.Click
+    Private Sub FileOpenCommand_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileOpenCommand.Click
         If OpenFileDialog1.ShowDialog = DialogResult.Cancel Then Exit Sub
         TargetFileLabel.Text = OpenFileDialog1.FileName
     End Sub
@@ -215,7 +215,7 @@ Public Class PrintProcForm
 
     Private Sub ClipBoardCheck_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClipBoardCheck.CheckedChanged
         ' In clipboard mode the file and encoding choices do not apply, so they are disabled.
-        FileOPenCommand.Enabled = Not (ClipBoardCheck.Checked)
+        FileOpenCommand.Enabled = Not (ClipBoardCheck.Checked)
         CharCodeSelect.Enabled = Not (ClipBoardCheck.Checked)
         If ClipBoardCheck.Checked Then TargetFileLabel.Text = ""
     End Sub
